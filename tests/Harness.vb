@@ -42,6 +42,12 @@ Public Class Harness
             .GewerkId = 7, .Alignment = 2, .Rotation = 45}
     End Function
 
+    ''' <summary>Whether the image's centre is red, as the templates' images are (in 16-bit colour).</summary>
+    Public Shared Function IsRed(image As Bitmap) As Boolean
+        Dim pixel As Color = image.GetPixel(image.Width \ 2, image.Height \ 2)
+        Return pixel.R > 200 AndAlso pixel.G < 50
+    End Function
+
     Public Function Item(name As String) As ListViewItem
         Return Sel.lv_vehicles.Items.Cast(Of ListViewItem).FirstOrDefault(Function(i) i.Text = name)
     End Function

@@ -14,8 +14,7 @@ Public Class TemplateListTests
 
             Assert.Equal({"A", "B"}, h.Sel.lv_vehicles.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
             Assert.Equal(View.LargeIcon, h.Sel.lv_vehicles.View)
-            Dim img As Bitmap = h.Sel.imgLarge.Images(h.Item("B").ImageKey)
-            Assert.True(img.GetPixel(40, 20).R > 200 AndAlso img.GetPixel(40, 20).G < 50)
+            Assert.True(Harness.IsRed(h.Sel.imgLarge.Images(h.Item("B").ImageKey)))
 
             Assert.False(h.Sel.cmdDraw.Enabled)
             Assert.False(h.Sel.cmdCancelDraw.Enabled)
