@@ -215,8 +215,26 @@ Public Class uc_Selection
         ucPos.QueryCoordinates()
     End Sub
 
+    ''' <summary>
+    ''' Fragt Name, Ebene und Bild einer neuen Vorlage ab; Abbrechen oder eine leere Eingabe
+    ''' speichert nichts.
+    ''' </summary>
     Private Sub mnuNewTemplate_Click(sender As Object, e As EventArgs) Handles mnuNewTemplate.Click
+        Dim tpl As New ItemTemplate
+        tpl.Name = InputBox("Name der Vorlage:", "Neue Vorlage...", "Neue Vorlage 1")
+        If tpl.Name = String.Empty Then Exit Sub
+        tpl.Ebene = InputBox("Ebene der Vorlage:", "Neue Vorlage...")
+        If tpl.Ebene = String.Empty Then Exit Sub
 
+        Using dlg As New OpenFileDialog With {.Title = "Bild der Vorlage", .Filter = "Bilder|*.png;*.bmp;*.gif;*.jpg;*.jpeg"}
+            If dlg.ShowDialog() <> DialogResult.OK Then Exit Sub
+            tpl.Image = Image.FromFile(dlg.FileName)
+        End Using
+        tpl.ShowPositionDialog = True
+
+        DBLayer.UpdateInsertTemplate(m_ds, tpl)
+        ' Neu geladen, damit die gespeicherte Vorlage unter ihrer Id erscheint.
+        LoadTemplates()
     End Sub
 
     ''' <summary>
