@@ -1,6 +1,5 @@
 Imports System.Reflection
 Imports TORTERIO.XMLStructure
-Imports TORTERIO.TORTERIO2DEngine.TORTERIOGraphObjects
 
 ''' <summary>Placing a template's symbol in the drawing: J5-J9.</summary>
 Public Class DrawingTests
@@ -60,11 +59,7 @@ Public Class DrawingTests
         scaling.Width = 30
         scaling.Height = 15
         Using h As New Harness(Harness.Template("A"), scaling)
-            h.Choose("A")
-            h.Sel.cmdDraw.PerformClick()
-            h.Doc.ClickAt(100, 120)
-
-            Dim icon = h.Doc.Icons.Single()
+            Dim icon = h.Place("A", 100, 120)
             Assert.Equal({100.0, 120.0, 45.0}, {icon.X, icon.Y, icon.Rotation})
             Assert.Equal("Ebene A", icon.LayerName)
             Assert.Equal("Thema A", DirectCast(icon.AttachedObjects, TORTERIOGraphNode).ThemeStr)
@@ -76,10 +71,7 @@ Public Class DrawingTests
             Assert.Equal({"100", "120"}, {h.Sel.ucPos.txtX.Text, h.Sel.ucPos.txtY.Text})
 
             h.Sel.ucPos.Cancel_Button.PerformClick()
-            h.Choose("S")
-            h.Sel.cmdDraw.PerformClick()
-            h.Doc.ClickAt(200, 220)
-            icon = h.Doc.Icons.Last()
+            icon = h.Place("S", 200, 220)
             Assert.True(icon.Scaled)
             Assert.Equal({2.5, 30.0, 15.0}, {icon.Scale, icon.Width, icon.Height})
         End Using
@@ -88,10 +80,7 @@ Public Class DrawingTests
     <Fact>
     Public Sub J8_NewCoordinatesMoveTheIcon_BadOnesAreRefused()
         Using h As New Harness(Harness.Template("A"))
-            h.Choose("A")
-            h.Sel.cmdDraw.PerformClick()
-            h.Doc.ClickAt(100, 120)
-            Dim icon = h.Doc.Icons.Single()
+            Dim icon = h.Place("A", 100, 120)
 
             h.Sel.ucPos.txtX.Text = "30,5"
             h.Sel.ucPos.txtY.Text = "abc"
@@ -116,9 +105,7 @@ Public Class DrawingTests
             Dim texts = Harness.Answer(Sub() h.Sel.mnuTemplateFromSelection.PerformClick(), Harness.Press(DialogResult.OK))
             Assert.Equal("Keine Symbole ausgewählt.", texts.Single())
 
-            h.Choose("A")
-            h.Sel.cmdDraw.PerformClick()
-            h.Doc.ClickAt(100, 120)
+            h.Place("A", 100, 120)
             h.Doc.ClickAt(101, 121)
             h.Sel.mnuTemplateFromSelection.PerformClick()
 

@@ -1,6 +1,7 @@
 Imports System.Reflection
 Imports TORTERIO
 Imports TORTERIO.TORTERIO2DEngine.TORTERIODocuments
+Imports TORTERIO.TORTERIO2DEngine.TORTERIOGraphObjects
 Imports TORTERIO.XMLStructure
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -56,6 +57,14 @@ Public Class Harness
         Item(name).Selected = True
         Application.DoEvents()
     End Sub
+
+    ''' <summary>Activates the template and clicks in the drawing at x, y; returns the placed icon.</summary>
+    Public Function Place(name As String, x As Double, y As Double) As SHGIcon
+        Choose(name)
+        Sel.cmdDraw.PerformClick()
+        Doc.ClickAt(x, y)
+        Return Doc.Icons.Last()
+    End Function
 
     ''' <summary>
     ''' Runs action and answers each modal box it opens with the next of answers; returns the

@@ -83,9 +83,7 @@ Public Class TemplateListTests
     Public Sub J12_PanelFollowsTheNewCurrentDocument()
         Using h As New Harness(Harness.Template("A"))
             h.Host.OpenDocument()
-            h.Choose("A")
-            h.Sel.cmdDraw.PerformClick()
-            h.Doc.ClickAt(50, 60)
+            h.Place("A", 50, 60)
             Assert.True(h.Sel.ucPos.Visible)
             Assert.Equal("Thema A", h.Doc.Icons.Single().AttachedObjects.ThemeStr)
         End Using
