@@ -68,7 +68,7 @@ Public Class Harness
 
     ''' <summary>
     ''' Runs action and answers each modal box it opens with the next of answers; returns the
-    ''' boxes' messages.
+    ''' boxes' messages (Mono's message box holds its text in the field msgbox_text).
     ''' </summary>
     Public Shared Function Answer(action As Action, ParamArray answers() As Action(Of Form)) As List(Of String)
         Dim texts As New List(Of String)
