@@ -43,6 +43,7 @@ Public Class uc_Selection
     Private m_PMan As PlugInManager
     Private m_dtlog As DataTable = New DataTable
     Private m_CommandExecuted As Boolean = False
+    Private m_ActiveTemplate As ItemTemplate
     Private m_CurrentLogFileName As String = String.Empty
 
     Private Sub uc_Selection_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -131,6 +132,7 @@ Public Class uc_Selection
             ' Marks the running command as started from this panel, so the commit handler applies
             ' template data only to it.
             m_CommandExecuted = True
+            m_ActiveTemplate = template
             cmdCancelDraw.Enabled = True
         Else
             ' With nothing selected, any running draw command is aborted instead.
@@ -175,9 +177,8 @@ Public Class uc_Selection
                 Dim node As New TORTERIOGraphNode  'Strukturknoten für Graphobjekt erzeugen
 
                 Dim gIcon As ISHGIcon = e.CommandObj
-                ' Expects the placed template to still be selected in the list when the command
-                ' commits.
-                Dim template As ItemTemplate = lv_vehicles.SelectedItems(0).Tag
+                ' The template activated for this command; the list selection may have changed since.
+                Dim template As ItemTemplate = m_ActiveTemplate
 
                 ' In VB a Nothing string equals String.Empty, so a missing theme is stored as "".
                 node.ThemeStr = If(template.Theme = String.Empty, "", template.Theme)
@@ -204,6 +205,8 @@ Public Class uc_Selection
                 ' The new icon goes to the position dialog, which then replaces the list.
                 ucPos.Item = gIcon
                 ShowPosPan()
+            ElseIf e.RealCommandText = ISHGDocument.DrawCommands.Abort Then
+                m_CommandExecuted = False
             End If
         ElseIf e.RealCommandText = ISHGDocument.DrawCommands.Abort Then
             If m_CommandExecuted = True Then
@@ -276,7 +279,7 @@ Public Class uc_Selection
             End If
 
         Catch ex As Exception
-
+            MsgBox("Fehler beim Erstellen der Vorlage!", vbCritical, "Vorlage erstellen...")
         End Try
     End Sub
 

@@ -160,8 +160,10 @@ Namespace TORTERIO2DEngine.TORTERIODocuments
             If command = ISHGDocument.DrawCommands.Symbol Then
                 _PendingImage = argument
             ElseIf command = ISHGDocument.DrawCommands.Abort Then
+                ' An aborted symbol command reports the icon that it would have placed.
+                Dim aborted As SHGIcon = If(PendingImage Is Nothing, Nothing, New SHGIcon(Me) With {.Image = PendingImage})
                 _PendingImage = Nothing
-                RaiseCommand(command, Nothing)
+                RaiseCommand(command, aborted)
             End If
             OnChanged()
         End Sub

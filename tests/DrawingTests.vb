@@ -71,7 +71,11 @@ Public Class DrawingTests
             Assert.Equal({"100", "120"}, {h.Sel.ucPos.txtX.Text, h.Sel.ucPos.txtY.Text})
 
             h.Sel.ucPos.Cancel_Button.PerformClick()
-            icon = h.Place("S", 200, 220)
+            h.Choose("S")
+            h.Sel.cmdDraw.PerformClick()
+            h.Sel.lv_vehicles.SelectedItems.Clear()
+            h.Doc.ClickAt(200, 220)
+            icon = h.Doc.Icons.Last()
             Assert.True(icon.Scaled)
             Assert.Equal({2.5, 30.0, 15.0}, {icon.Scale, icon.Width, icon.Height})
         End Using
