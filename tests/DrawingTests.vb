@@ -1,11 +1,11 @@
 Imports System.Reflection
 Imports TORTERIO.XMLStructure
 
-''' <summary>Placing a template's symbol in the drawing: J5-J9.</summary>
+''' <summary>Placing a template's symbol in the drawing.</summary>
 Public Class DrawingTests
 
     <Fact>
-    Public Sub J5_ActivationPreparesTheLayerAndStartsTheSymbolCommand()
+    Public Sub ActivationPreparesTheLayerAndStartsTheSymbolCommand()
         Using h As New Harness(Harness.Template("A"))
             h.Choose("A")
             h.Sel.cmdDraw.PerformClick()
@@ -22,7 +22,7 @@ Public Class DrawingTests
     End Sub
 
     <Fact>
-    Public Sub J5_DoubleClickActivates_AndWithNothingChosenTheCommandIsAborted()
+    Public Sub DoubleClickActivates_AndWithNothingChosenTheCommandIsAborted()
         Using h As New Harness(Harness.Template("A"))
             h.Choose("A")
             Dim onDoubleClick As MethodInfo = GetType(Control).GetMethod("OnMouseDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance)
@@ -37,7 +37,7 @@ Public Class DrawingTests
     End Sub
 
     <Fact>
-    Public Sub J6_CancelAbortsAndTheNextIconIsNotThePanels()
+    Public Sub CancelAbortsAndTheNextIconIsNotThePanels()
         Using h As New Harness(Harness.Template("A"))
             h.Choose("A")
             h.Sel.cmdDraw.PerformClick()
@@ -52,7 +52,7 @@ Public Class DrawingTests
     End Sub
 
     <Fact>
-    Public Sub J7_ClickPlacesTheSymbolWithTheTemplatesData()
+    Public Sub ClickPlacesTheSymbolWithTheTemplatesData()
         Dim scaling As ItemTemplate = Harness.Template("S")
         scaling.Scale = True
         scaling.ScaleFaktor = 2.5
@@ -82,7 +82,7 @@ Public Class DrawingTests
     End Sub
 
     <Fact>
-    Public Sub J8_NewCoordinatesMoveTheIcon_BadOnesAreRefused()
+    Public Sub NewCoordinatesMoveTheIcon_BadOnesAreRefused()
         Using h As New Harness(Harness.Template("A"))
             Dim icon = h.Place("A", 100, 120)
 
@@ -104,7 +104,7 @@ Public Class DrawingTests
     End Sub
 
     <Fact>
-    Public Sub J9_TemplateFromTheSelectedIcon_OrAMessageWithoutOne()
+    Public Sub TemplateFromTheSelectedIcon_OrAMessageWithoutOne()
         Using h As New Harness(Harness.Template("A"))
             Dim texts = Harness.Answer(Sub() h.Sel.mnuTemplateFromSelection.PerformClick(), Harness.Press(DialogResult.OK))
             Assert.Equal("Keine Symbole ausgewählt.", texts.Single())

@@ -1,4 +1,4 @@
-''' <summary>"Neu..." in the list's menu: J11.</summary>
+''' <summary>"Neu..." in the list's menu.</summary>
 Public Class NewTemplateTests
 
     Private Shared Function TypeIn(text As String) As Action(Of Form)
@@ -9,7 +9,7 @@ Public Class NewTemplateTests
     End Function
 
     <Fact>
-    Public Sub J11_NewStoresTheAnsweredTemplate()
+    Public Sub NewStoresTheAnsweredTemplate()
         Dim file As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".png")
         Harness.Template("X").Image.Save(file, Imaging.ImageFormat.Png)
         Using h As New Harness()
@@ -28,7 +28,7 @@ Public Class NewTemplateTests
     End Sub
 
     <Fact>
-    Public Sub J11_CancelStoresNothing()
+    Public Sub CancelStoresNothing()
         Using h As New Harness()
             Harness.Answer(Sub() h.Sel.mnuNewTemplate.PerformClick(), TypeIn("Hydrant"), Harness.Press(DialogResult.Cancel))
             Assert.Equal(0, DBLayer.SelectTemplates(h.Ds, "").Rows.Count)

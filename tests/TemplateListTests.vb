@@ -1,10 +1,10 @@
 Imports TORTERIO.PlugInLib
 
-''' <summary>The template list: J1-J4, J10 and J12.</summary>
+''' <summary>The template list.</summary>
 Public Class TemplateListTests
 
     <Fact>
-    Public Sub J1_TabListsStoredTemplatesWithTheirImages()
+    Public Sub TabListsStoredTemplatesWithTheirImages()
         Using h As New Harness(Harness.Template("A"), Harness.Template("B"))
             Dim main As GToolboxMain = h.Host.PlugIns(0)
             Dim header As ucHeader = main.panTop.Controls(0)
@@ -23,7 +23,7 @@ Public Class TemplateListTests
     End Sub
 
     <Fact>
-    Public Sub J2_HelpShowsThePlugInsTopic()
+    Public Sub HelpShowsThePlugInsTopic()
         Using h As New Harness()
             Dim main As GToolboxMain = h.Host.PlugIns(0)
             DirectCast(main.panTop.Controls(0).Controls.Cast(Of Control).Single(Function(c) c.Text = "Hilfe"), Button).PerformClick()
@@ -34,7 +34,7 @@ Public Class TemplateListTests
     End Sub
 
     <Fact>
-    Public Sub J3_ViewSwitchesBetweenLargeAndSmallIcons()
+    Public Sub ViewSwitchesBetweenLargeAndSmallIcons()
         Using h As New Harness(Harness.Template("A"))
             h.Sel.cbAnsicht.SelectedIndex = 1
             Assert.Equal(View.SmallIcon, h.Sel.lv_vehicles.View)
@@ -44,7 +44,7 @@ Public Class TemplateListTests
     End Sub
 
     <Fact>
-    Public Sub J4_ChoosingEnablesActivation()
+    Public Sub ChoosingEnablesActivation()
         Using h As New Harness(Harness.Template("A"))
             h.Choose("A")
             Assert.True(h.Sel.cmdDraw.Enabled)
@@ -54,7 +54,7 @@ Public Class TemplateListTests
     End Sub
 
     <Fact>
-    Public Sub J10_YesDeletesTheTemplate_AndItsIdIsNotReused()
+    Public Sub YesDeletesTheTemplate_AndItsIdIsNotReused()
         Using h As New Harness(Harness.Template("A"), Harness.Template("B"))
             h.Choose("B")
             Dim id As Integer = DirectCast(h.Item("B").Tag, ItemTemplate).Id
@@ -69,7 +69,7 @@ Public Class TemplateListTests
     End Sub
 
     <Fact>
-    Public Sub J10_NoKeepsTheTemplate()
+    Public Sub DeleteAnsweredNoKeepsTheTemplate()
         Using h As New Harness(Harness.Template("A"))
             h.Choose("A")
             Dim texts = Harness.Answer(Sub() h.Sel.mnuDeleteTemplate.PerformClick(), Harness.Press(DialogResult.No))
@@ -80,7 +80,7 @@ Public Class TemplateListTests
     End Sub
 
     <Fact>
-    Public Sub J12_PanelFollowsTheNewCurrentDocument()
+    Public Sub PanelFollowsTheNewCurrentDocument()
         Using h As New Harness(Harness.Template("A"))
             h.Host.OpenDocument()
             h.Place("A", 50, 60)
