@@ -25,7 +25,7 @@ Partial Class uc_Selection
         Me.imgSmall = New System.Windows.Forms.ImageList(Me.components)
         Me.TabPage1 = New System.Windows.Forms.TabPage()
         Me.panMain = New System.Windows.Forms.Panel()
-        Me.lv_vehicles = New TORTERIO.TORTERIO_ListView()
+        Me.lv_templates = New TORTERIO.TORTERIO_ListView()
         Me.cmnuTemplate = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.mnuNewTemplate = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuTemplateFromSelection = New System.Windows.Forms.ToolStripMenuItem()
@@ -76,27 +76,27 @@ Partial Class uc_Selection
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.panMain.Controls.Add(Me.ucPos)
-        Me.panMain.Controls.Add(Me.lv_vehicles)
+        Me.panMain.Controls.Add(Me.lv_templates)
         Me.panMain.Location = New System.Drawing.Point(3, 80)
         Me.panMain.Name = "panMain"
         Me.panMain.Size = New System.Drawing.Size(409, 371)
         Me.panMain.TabIndex = 10
         '
-        'lv_vehicles
+        'lv_templates
         '
-        Me.lv_vehicles.CausesValidation = False
-        Me.lv_vehicles.ContextMenuStrip = Me.cmnuTemplate
-        Me.lv_vehicles.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.lv_vehicles.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lv_vehicles.HideSelection = False
-        Me.lv_vehicles.LargeImageList = Me.imgLarge
-        Me.lv_vehicles.Location = New System.Drawing.Point(0, 0)
-        Me.lv_vehicles.MultiSelect = False
-        Me.lv_vehicles.Name = "lv_vehicles"
-        Me.lv_vehicles.Size = New System.Drawing.Size(409, 371)
-        Me.lv_vehicles.SmallImageList = Me.imgSmall
-        Me.lv_vehicles.TabIndex = 5
-        Me.lv_vehicles.UseCompatibleStateImageBehavior = False
+        Me.lv_templates.CausesValidation = False
+        Me.lv_templates.ContextMenuStrip = Me.cmnuTemplate
+        Me.lv_templates.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.lv_templates.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lv_templates.HideSelection = False
+        Me.lv_templates.LargeImageList = Me.imgLarge
+        Me.lv_templates.Location = New System.Drawing.Point(0, 0)
+        Me.lv_templates.MultiSelect = False
+        Me.lv_templates.Name = "lv_templates"
+        Me.lv_templates.Size = New System.Drawing.Size(409, 371)
+        Me.lv_templates.SmallImageList = Me.imgSmall
+        Me.lv_templates.TabIndex = 5
+        Me.lv_templates.UseCompatibleStateImageBehavior = False
         '
         'cmnuTemplate
         '
@@ -217,7 +217,7 @@ Partial Class uc_Selection
     Friend WithEvents cmdCancelDraw As System.Windows.Forms.Button
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents cbAnsicht As System.Windows.Forms.ComboBox
-    Friend WithEvents lv_vehicles As System.Windows.Forms.ListView
+    Friend WithEvents lv_templates As System.Windows.Forms.ListView
     Friend WithEvents tbc_menue As System.Windows.Forms.TabControl
     Friend WithEvents cmnuTemplate As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents mnuNewTemplate As System.Windows.Forms.ToolStripMenuItem

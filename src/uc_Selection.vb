@@ -66,37 +66,37 @@ Public Class uc_Selection
     ''' </summary>
     Private Sub LoadTemplates()
         Dim tpls As DataTable = DBLayer.SelectTemplates(m_ds, "")
-        lv_vehicles.Items.Clear()
+        lv_templates.Items.Clear()
         For Each tr As DataRow In tpls.Rows
             Dim tpl As ItemTemplate = ItemTemplate.FromRow(tr)
             imgLarge.Images.Add(tpl.Id.ToString, tpl.Image)
             imgSmall.Images.Add(tpl.Id.ToString, tpl.Image)
 
             ' Tag holds the ItemTemplate that the other handlers read back from the selected item.
-            lv_vehicles.Items.Add(tpl.Id.ToString, tpl.Name, tpl.Id.ToString).Tag = tpl
+            lv_templates.Items.Add(tpl.Id.ToString, tpl.Name, tpl.Id.ToString).Tag = tpl
         Next
     End Sub
 
     Private Sub cbAnsicht_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbAnsicht.SelectedIndexChanged
         If cbAnsicht.SelectedIndex = 0 Then
-            lv_vehicles.View = View.LargeIcon
+            lv_templates.View = View.LargeIcon
         Else
-            lv_vehicles.View = View.SmallIcon
+            lv_templates.View = View.SmallIcon
         End If
     End Sub
 
-    Private Sub lv_vehicles_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lv_vehicles.SelectedIndexChanged
-        cmdDraw.Enabled = lv_vehicles.SelectedItems.Count > 0
+    Private Sub lv_templates_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lv_templates.SelectedIndexChanged
+        cmdDraw.Enabled = lv_templates.SelectedItems.Count > 0
     End Sub
 
-    Private Sub lv_vehicles_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lv_vehicles.MouseDoubleClick
-        If lv_vehicles.SelectedItems.Count > 0 Then
+    Private Sub lv_templates_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lv_templates.MouseDoubleClick
+        If lv_templates.SelectedItems.Count > 0 Then
             ' The double-clicked item becomes the only selection, since MultiSelect is off.
-            Dim info As ListViewHitTestInfo = lv_vehicles.HitTest(e.Location)
+            Dim info As ListViewHitTestInfo = lv_templates.HitTest(e.Location)
 
             If Not info Is Nothing Then
                 If Not info.Item Is Nothing Then
-                    lv_vehicles.SelectedItems.Clear()
+                    lv_templates.SelectedItems.Clear()
                     info.Item.Selected = True
                     ActivateDrawing()
                 End If
@@ -111,8 +111,8 @@ Public Class uc_Selection
     Private Sub ActivateDrawing()
         Dim gdoc As ISHGDocument = XMLDocument.XMLDoc.CurrentXMLDoc.GraphDoc
 
-        If lv_vehicles.SelectedItems.Count > 0 Then
-            Dim template As ItemTemplate = lv_vehicles.SelectedItems(0).Tag
+        If lv_templates.SelectedItems.Count > 0 Then
+            Dim template As ItemTemplate = lv_templates.SelectedItems(0).Tag
 
             Dim ebene As TORTERIOLayer
             ' The template's layer is created when the document lacks it, then made current so the
@@ -147,9 +147,9 @@ Public Class uc_Selection
 
     Public ReadOnly Property SelectedImage As Image
         Get
-            If lv_vehicles.SelectedItems.Count > 0 Then
+            If lv_templates.SelectedItems.Count > 0 Then
                 ' Item Name equals the template Id, the key under which its image was added.
-                Return imgLarge.Images(lv_vehicles.SelectedItems(0).Name)
+                Return imgLarge.Images(lv_templates.SelectedItems(0).Name)
             Else
                 Return Nothing
             End If
@@ -285,22 +285,22 @@ Public Class uc_Selection
 
     Private Sub mnuDeleteTemplate_Click(sender As Object, e As EventArgs) Handles mnuDeleteTemplate.Click
         ' Deletes only after a Yes answer and with an item selected.
-        If MsgBox("Wollen Sie diese Vorlage wirklich löschen?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Vorlage löschen...") = MsgBoxResult.Yes AndAlso lv_vehicles.SelectedItems.Count > 0 Then
-            Dim tpl As ItemTemplate = lv_vehicles.SelectedItems(0).Tag
+        If MsgBox("Wollen Sie diese Vorlage wirklich löschen?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Vorlage löschen...") = MsgBoxResult.Yes AndAlso lv_templates.SelectedItems.Count > 0 Then
+            Dim tpl As ItemTemplate = lv_templates.SelectedItems(0).Tag
 
             DBLayer.DeleteTemplate(m_ds, tpl.Id)
-            lv_vehicles.Items.Remove(lv_vehicles.SelectedItems(0))
+            lv_templates.Items.Remove(lv_templates.SelectedItems(0))
             MsgBox("Vorlage wurde erfolgreich gelöscht.", MsgBoxStyle.Information, "Vorlage löschen...")
         End If
     End Sub
 
     Private Sub ShowPosPan()
-        lv_vehicles.Visible = False
+        lv_templates.Visible = False
         ucPos.Visible = True
     End Sub
 
     Private Sub HidePosPan()
-        lv_vehicles.Visible = True
+        lv_templates.Visible = True
         ucPos.Visible = False
     End Sub
 

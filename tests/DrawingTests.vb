@@ -27,10 +27,10 @@ Public Class DrawingTests
             h.Choose("A")
             Dim onDoubleClick As MethodInfo = GetType(Control).GetMethod("OnMouseDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance)
             Dim at As Point = h.Item("A").Bounds.Location + New Size(5, 5)
-            onDoubleClick.Invoke(h.Sel.lv_vehicles, {New MouseEventArgs(MouseButtons.Left, 2, at.X, at.Y, 0)})
+            onDoubleClick.Invoke(h.Sel.lv_templates, {New MouseEventArgs(MouseButtons.Left, 2, at.X, at.Y, 0)})
             Assert.NotNull(h.Doc.PendingImage)
 
-            h.Sel.lv_vehicles.SelectedItems.Clear()
+            h.Sel.lv_templates.SelectedItems.Clear()
             GetType(uc_Selection).GetMethod("ActivateDrawing", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(h.Sel, Nothing)
             Assert.Null(h.Doc.PendingImage)
         End Using
@@ -67,13 +67,13 @@ Public Class DrawingTests
             Assert.False(icon.Scaled)
             Assert.Equal(80.0, icon.Width)
             Assert.True(h.Sel.ucPos.Visible)
-            Assert.False(h.Sel.lv_vehicles.Visible)
+            Assert.False(h.Sel.lv_templates.Visible)
             Assert.Equal({"100", "120"}, {h.Sel.ucPos.txtX.Text, h.Sel.ucPos.txtY.Text})
 
             h.Sel.ucPos.Cancel_Button.PerformClick()
             h.Choose("S")
             h.Sel.cmdDraw.PerformClick()
-            h.Sel.lv_vehicles.SelectedItems.Clear()
+            h.Sel.lv_templates.SelectedItems.Clear()
             h.Doc.ClickAt(200, 220)
             icon = h.Doc.Icons.Last()
             Assert.True(icon.Scaled)
@@ -99,7 +99,7 @@ Public Class DrawingTests
             Assert.Same(icon, h.Doc.SelectedObjects.Single())
 
             h.Sel.ucPos.Cancel_Button.PerformClick()
-            Assert.True(h.Sel.lv_vehicles.Visible)
+            Assert.True(h.Sel.lv_templates.Visible)
         End Using
     End Sub
 

@@ -50,7 +50,7 @@ Public Class Harness
     End Function
 
     Public Function Item(name As String) As ListViewItem
-        Return Sel.lv_vehicles.Items.Cast(Of ListViewItem).FirstOrDefault(Function(i) i.Text = name)
+        Return Sel.lv_templates.Items.Cast(Of ListViewItem).FirstOrDefault(Function(i) i.Text = name)
     End Function
 
     Public Sub Choose(name As String)

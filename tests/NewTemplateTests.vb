@@ -32,7 +32,7 @@ Public Class NewTemplateTests
         Using h As New Harness()
             Harness.Answer(Sub() h.Sel.mnuNewTemplate.PerformClick(), TypeIn("Hydrant"), Harness.Press(DialogResult.Cancel))
             Assert.Equal(0, DBLayer.SelectTemplates(h.Ds, "").Rows.Count)
-            Assert.Empty(h.Sel.lv_vehicles.Items)
+            Assert.Empty(h.Sel.lv_templates.Items)
         End Using
     End Sub
 

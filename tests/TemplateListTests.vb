@@ -12,8 +12,8 @@ Public Class TemplateListTests
             Assert.False(header.Controls.Cast(Of Control).Single(Function(c) c.Text = "Berichte").Visible)
             Assert.Equal("Vorlagen", h.Sel.tbc_menue.SelectedTab.Text)
 
-            Assert.Equal({"A", "B"}, h.Sel.lv_vehicles.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
-            Assert.Equal(View.LargeIcon, h.Sel.lv_vehicles.View)
+            Assert.Equal({"A", "B"}, h.Sel.lv_templates.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+            Assert.Equal(View.LargeIcon, h.Sel.lv_templates.View)
             Assert.True(Harness.IsRed(h.Sel.imgLarge.Images(h.Item("B").ImageKey)))
 
             Assert.False(h.Sel.cmdDraw.Enabled)
@@ -37,9 +37,9 @@ Public Class TemplateListTests
     Public Sub ViewSwitchesBetweenLargeAndSmallIcons()
         Using h As New Harness(Harness.Template("A"))
             h.Sel.cbAnsicht.SelectedIndex = 1
-            Assert.Equal(View.SmallIcon, h.Sel.lv_vehicles.View)
+            Assert.Equal(View.SmallIcon, h.Sel.lv_templates.View)
             h.Sel.cbAnsicht.SelectedIndex = 0
-            Assert.Equal(View.LargeIcon, h.Sel.lv_vehicles.View)
+            Assert.Equal(View.LargeIcon, h.Sel.lv_templates.View)
         End Using
     End Sub
 
@@ -48,7 +48,7 @@ Public Class TemplateListTests
         Using h As New Harness(Harness.Template("A"))
             h.Choose("A")
             Assert.True(h.Sel.cmdDraw.Enabled)
-            h.Sel.lv_vehicles.SelectedItems.Clear()
+            h.Sel.lv_templates.SelectedItems.Clear()
             Assert.False(h.Sel.cmdDraw.Enabled)
         End Using
     End Sub
