@@ -36,7 +36,7 @@ Public Class GToolboxMain
 
     End Sub
 
-    Private Sub FLMain_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub GToolboxMain_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         'Hier kann man z.B. Code zum Initialisieren einfügen. Für eine schnellere Reaktion beim Laden des Reiters
         'empfielt es sich aber, Code für die Initilisierung an der Stelle OnMyFocus() einzufügen.
         'Code, der nur einmal ausgeführt werden soll, z.B. für Initialiserung muss an den Anfang von OnMyFocus
